@@ -1,0 +1,17 @@
+' Stand-in for the maker's WakoComboBoxEx control, which no registry serves: a ComboBox whose back colour
+' is OnBackColor while it has the focus and OutBackColor while it has not.
+Namespace WakoCombBoxEx
+
+    Public Class WakoComboBoxEx
+        Inherits ComboBox
+
+        Public Property OnBackColor As Color = SystemColors.Window
+        Public Property OutBackColor As Color = SystemColors.Window
+
+        Public Sub New()
+            Hook(Me, Function() OnBackColor, Function() OutBackColor)
+        End Sub
+
+    End Class
+
+End Namespace
