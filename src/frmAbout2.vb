@@ -1,0 +1,12 @@
+Public Class frmAbout2
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frmAbout2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The title and version come from the assembly.
+        Me.lblTitle.Text = My.Application.Info.Title
+        Me.lblVersion.Text = "バージョン " & My.Application.Info.Version.ToString
+    End Sub
+End Class
