@@ -173,8 +173,8 @@ Public Class frmMain
         strW1EDATE = txtSDay2.Text.Replace("/", "")
 
         ' 一般 joins the insurance combination to fetch insurer and public-expense numbers. 包括 takes
-        ' only visits with hkncombinum '9999' and selects constant blanks in place of the
-        ' insurance fields.
+        ' only visits with hkncombinum '9999', selects that number as hoken_cd and constant blanks in
+        ' place of the insurance fields.
         If optKubun1.Checked = True Then
 
             ' to_number turns the text combination number into a number, so '0001' becomes 1.
@@ -203,7 +203,7 @@ Public Class frmMain
 
             strWSQL1 = "SELECT tbl_ptnum.ptnum, tbl_ptinf.ptid, tbl_ptinf.kananame, tbl_ptinf.name, tbl_ptinf.sex, tbl_ptinf.birthday, tbl_jyurrk.sryymd, " &
                 "tbl_jyurrk.nyugaikbn, tbl_jyurrk.sryka,'9999' AS hknjanum, ' ' AS honkzkkbn, ' ' AS kigo,' ' AS num, ' ' AS ftnjanum, ' ' AS jkysnum, ' ' AS ftnjanum2, " &
-                "' ' AS jkysnum2,tbl_jyurrk.drcd,' ' AS hojokbn,' ' AS hknnum,tbl_jyurrk.srykbn2,tbl_jyurrk.srykbn3,tbl_jyurrk.srykbn4"
+                "' ' AS jkysnum2,tbl_jyurrk.drcd,' ' AS hojokbn,' ' AS hknnum,tbl_jyurrk.srykbn2,tbl_jyurrk.srykbn3,tbl_jyurrk.srykbn4,9999 AS hoken_cd"
 
             strWSQL = " FROM tbl_jyurrk INNER JOIN (tbl_ptinf INNER JOIN tbl_ptnum ON " &
                 "(tbl_ptinf.ptid = tbl_ptnum.ptid) AND (tbl_ptinf.hospnum = tbl_ptnum.hospnum)) ON " &
@@ -243,7 +243,7 @@ Public Class frmMain
             ' code.
             strCombWORDER = cmbSKa.Text.Split("-"c)
 
-            If strWKa.Length > 0 Then
+            If strCombWORDER(0).Length > 0 Then
                 strWSName = " AND tbl_jyurrk.sryka='" & strCombWORDER(0).Replace("'", "''") & "'"
             End If
 
