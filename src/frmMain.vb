@@ -1026,7 +1026,7 @@ Public Class frmMain
                             .Rows(intWY).Cells(7).Value = (NpgsqlDataRdr("sryka").ToString.Trim)
                             ' The doctor is looked up once per load and reused for every line.
                             If strDrName.Length = 0 Then
-                                strDrName = ORCA_GetRireki_DoctorCode2(NpgsqlDataRdr("hospnum").ToString.Trim, NpgsqlDataRdr("ptid").ToString.Trim, txtSDay1.Text.Replace("/", ""), NpgsqlDataRdr("sryka").ToString.Trim, "1")
+                                strDrName = ORCA_GetRireki_DoctorCode2(NpgsqlDataRdr("hospnum").ToString.Trim, NpgsqlDataRdr("ptid").ToString.Trim, strWWTDay.Replace("/", ""), NpgsqlDataRdr("sryka").ToString.Trim, "1")
                             End If
                             .Rows(intWY).Cells(8).Value = (strDrName)
                             .Rows(intWY).Cells(9).Value = (NpgsqlDataRdr("hkncombi").ToString.Trim)
