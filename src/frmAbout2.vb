@@ -6,7 +6,7 @@ Public Class frmAbout2
 
     Private Sub frmAbout2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The title and version come from the assembly.
-        Me.lblTitle.Text = My.Application.Info.Title
-        Me.lblVersion.Text = "バージョン " & My.Application.Info.Version.ToString
+        Me.lblTitle.Text = AppInfo.Title
+        Me.lblVersion.Text = "バージョン " & AppInfo.Version.ToString
     End Sub
 End Class

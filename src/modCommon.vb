@@ -46,8 +46,13 @@ Module modCommon
     Private ReadOnly dicORCAKa As New Dictionary(Of String, String)
     Private ReadOnly dicORCADoctor As New Dictionary(Of String, String)
 
+    ''' <summary>
+    ''' The program's own assembly: its folder, title and version.
+    ''' </summary>
+    Friend ReadOnly AppInfo As New ApplicationServices.AssemblyInfo(GetType(modCommon).Assembly)
+
     Public Function Get_AppPath() As String
-        Return My.Application.Info.DirectoryPath
+        Return AppInfo.DirectoryPath
     End Function
 
     Public Function Get_AppPath2() As String
@@ -249,7 +254,7 @@ Module modCommon
             If verNew Is Nothing Then
                 Throw New Exception("バージョン情報が見つかりません。")
             End If
-            If verNew > My.Application.Info.Version Then
+            If verNew > AppInfo.Version Then
                 If MessageBox.Show("新しいバージョン " & verNew.ToString & " があります。" & vbNewLine & "ページを開きますか？", "バージョンアップ確認", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
                     Process.Start(strUpdateURL)
                 End If
