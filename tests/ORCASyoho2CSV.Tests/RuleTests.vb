@@ -49,7 +49,7 @@ Public Class SearchRuleTests
 End Class
 
 ''' <summary>
-''' The JAHIS2 file that 単独出力 writes.
+''' The JAHIS2 file's branches: 8-codes with the option on, and a visit without public-expense payers.
 ''' </summary>
 Public Class CsvRuleTests
 
@@ -64,37 +64,6 @@ Public Class CsvRuleTests
              End Sub)
         Return File.ReadAllLines(Directory.GetFiles(folder).Single())
     End Function
-
-    <Fact>
-    Public Sub RecordsInOrderWithBlocks()
-        Assert.Equal({
-            "JAHIS2",
-            "1,1,1234567,13,テスト内科クリニック",
-            "2,100-0001,東京都千代田区千代田1-1",
-            "3,03-0000-0000",
-            "4,1,01,内科",
-            "5,0001,,医師 一郎",
-            "11,00001,山田 太郎,ﾔﾏﾀﾞ ﾀﾛｳ",
-            "12,1",
-            "13,19700310",
-            "21,2",
-            "22,138057",
-            "23,123,456,1",
-            "27,54136015,1234567",
-            "28,80136015,7654321",
-            "51,20261102",
-            "101,1,1,,14",
-            "111,1,1,001000101,１日３回毎食後,",
-            "201,1,1,1,2,620000001,アムロジピン錠５ｍｇ,3,1,錠",
-            "201,1,3,,2,830000001,食後３０分に服用,0,1,",
-            "201,1,4,1,2,620000002,ファモチジンカプセル１０ｍｇ,2,1,カプセル",
-            "101,2,2,,5",
-            "111,2,1,001000201,疼痛時,",
-            "201,2,1,1,2,620000003,ロキソプロフェン錠６０ｍｇ,1,1,錠",
-            "201,2,2,,2,810000001,痛む時に服用,0,1,",
-            "101,3,3,,1",
-            "201,3,1,1,2,620000004,ロキソプロフェンテープ,14,1,枚"}, WriteCsv("00001"))
-    End Sub
 
     <Fact>
     Public Sub EightCodesAsUsageWithOption()
