@@ -369,9 +369,11 @@ Module modCommon
     End Function
 
     Private Function Get_Name(ByVal dicNames As Dictionary(Of String, String), ByVal strCode As String) As String
-        Dim strName As String = ""
-        dicNames.TryGetValue(strCode, strName)
-        Return strName
+        Dim strName As String = Nothing
+        If dicNames.TryGetValue(strCode, strName) Then
+            Return strName
+        End If
+        Return ""
     End Function
 
     Public Function ORCA_Get_Ka_Data2() As Integer
