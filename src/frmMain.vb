@@ -396,7 +396,7 @@ Public Class frmMain
 
         ' Clearing or refilling the grid also raises this event. The flag keeps it from reading
         ' rows that are being removed.
-        If intWSearch = 1 Then
+        If intWSearch = 1 OrElse Me.Disposing Then
             Exit Sub
         End If
 

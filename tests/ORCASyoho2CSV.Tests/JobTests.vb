@@ -273,11 +273,14 @@ Public Class JobTests
         WriteSettings()
         OnUi(Sub()
                  Dim main = StartMain()
+                 Search(main)
                  main.cmdEnd.PerformClick()
                  Assert.True(main.IsDisposed)
                  main = StartMain()
+                 Search(main)
                  main.mnuFileEnd.PerformClick()
                  Assert.True(main.IsDisposed)
+                 Assert.Equal(4, Dialogs.Count) ' the trial dialog and message of each start: no error while closing
              End Sub)
     End Sub
 
