@@ -117,6 +117,22 @@ Public Module Harness
         main.cmdSearch.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' 単独出力 of the visit of ptnum after 検索, with a settings file holding the given extra lines.
+    ''' Returns the output folder.
+    ''' </summary>
+    Public Function OutputVisit(ptnum As String, ParamArray settings As String()) As String
+        Dim folder = WriteSettings(settings)
+        OnUi(Sub()
+                 Dim main = StartMain()
+                 Search(main)
+                 SelectVisit(main, ptnum)
+                 Answer(Ok)
+                 main.cmdOutTandoku.PerformClick()
+             End Sub)
+        Return folder
+    End Function
+
     Public Sub SelectVisit(main As frmMain, ptnum As String)
         main.dgvData.CurrentCell = main.dgvData.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = ptnum).Cells(0)
     End Sub

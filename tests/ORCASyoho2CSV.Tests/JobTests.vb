@@ -173,15 +173,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job10_SingleOutputWritesCsv()
-        Dim folder = WriteSettings()
-        OnUi(Sub()
-                 Dim main = StartMain()
-                 Search(main)
-                 SelectVisit(main, "00001")
-                 Answer(Ok)
-                 main.cmdOutTandoku.PerformClick()
-                 Assert.Equal("出力確認:ファイル出力を行いました。", Dialogs.Last)
-             End Sub)
+        Dim folder = OutputVisit("00001")
+        Assert.Equal("出力確認:ファイル出力を行いました。", Dialogs.Last)
         Assert.Equal({
             "JAHIS2",
             "1,1,1234567,13,テスト内科クリニック",

@@ -54,15 +54,7 @@ End Class
 Public Class CsvRuleTests
 
     Private Shared Function WriteCsv(ptnum As String, ParamArray settings As String()) As String()
-        Dim folder = WriteSettings(settings)
-        OnUi(Sub()
-                 Dim main = StartMain()
-                 Search(main)
-                 SelectVisit(main, ptnum)
-                 Answer(Ok)
-                 main.cmdOutTandoku.PerformClick()
-             End Sub)
-        Return File.ReadAllLines(Directory.GetFiles(folder).Single())
+        Return File.ReadAllLines(Directory.GetFiles(OutputVisit(ptnum, settings)).Single())
     End Function
 
     <Fact>
