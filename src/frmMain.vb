@@ -109,6 +109,9 @@ Public Class frmMain
             MessageBox.Show("出力を完了しました。", "処理完了", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            intWSearch = 0
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
@@ -1019,7 +1022,7 @@ Public Class frmMain
                             ' Whole numbers lose their decimals: 2 gives "2.00" and then "2". 0.5
                             ' stays "0.50".
                             deSuryo = Decimal.Parse(NpgsqlDataRdr("DSuryo").ToString)
-                            strSuryo = deSuryo.ToString("#,#0.00")
+                            strSuryo = deSuryo.ToString("0.00")
                             .Rows(intWY).Cells(4).Value = (strSuryo.Replace(".00", ""))
                             .Rows(intWY).Cells(5).Value = (Convert_Tani(NpgsqlDataRdr("taniname").ToString.Trim))
                             .Rows(intWY).Cells(6).Value = (NpgsqlDataRdr("Dkaisu").ToString.Trim)
