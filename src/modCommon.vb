@@ -62,7 +62,7 @@ Module modCommon
     ''' <summary>
     ''' The settings file: one "key=value" line per setting, in the program folder.
     ''' </summary>
-    Private Function Get_SysFileName() As String
+    Friend Function Get_SysFileName() As String
         Return System.IO.Path.Combine(Get_AppPath(), "ORCASyoho2CSV.ini")
     End Function
 

@@ -78,12 +78,6 @@ Public Module Harness
         End If
     End Sub
 
-    Public ReadOnly Property SettingsFile As String
-        Get
-            Return Path.Combine(Get_AppPath(), "ORCASyoho2CSV.ini")
-        End Get
-    End Property
-
     ''' <summary>
     ''' A settings file as after the first start: the ORCA stand-in's connection, today as the first
     ''' start, a new empty output folder, and the given extra lines. Returns the output folder.
@@ -91,7 +85,7 @@ Public Module Harness
     Public Function WriteSettings(ParamArray extra As String()) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "orca-out-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
-        File.WriteAllLines(SettingsFile, {"ORCAIPAddress=127.0.0.1", "ORCAPort=" & DbPort, "ORCADBName=orca", "ORCAUser=orca",
+        File.WriteAllLines(Get_SysFileName(), {"ORCAIPAddress=127.0.0.1", "ORCAPort=" & DbPort, "ORCADBName=orca", "ORCAUser=orca",
             "ORCAPassword=orca", "FirstDay=" & Date.Today.ToString("yyyyMMdd"), "ForderName=" & folder}.Concat(extra))
         Return folder
     End Function

@@ -6,7 +6,7 @@ Public Class JobTests
     <Fact>
     Public Sub Job01_StartsBehindTrialCheck()
         WriteSettings()
-        File.WriteAllLines(SettingsFile, File.ReadAllLines(SettingsFile).Where(Function(l) Not l.StartsWith("FirstDay=")))
+        File.WriteAllLines(Get_SysFileName(), File.ReadAllLines(Get_SysFileName()).Where(Function(l) Not l.StartsWith("FirstDay=")))
         Dim days As String = Nothing
         OnUi(Sub()
                  Answer(Sub(f)
@@ -18,12 +18,12 @@ Public Class JobTests
                  Assert.Equal("ORCA 処方データ CSV出力　JAHIS2 - 試用中", main.Text)
              End Sub)
         Assert.Equal("試用期間は残り 10 日です。", days)
-        Assert.Contains("FirstDay=" & Date.Today.ToString("yyyyMMdd"), File.ReadAllLines(SettingsFile))
+        Assert.Contains("FirstDay=" & Date.Today.ToString("yyyyMMdd"), File.ReadAllLines(Get_SysFileName()))
     End Sub
 
     <Fact>
     Public Sub Job02_FirstStartAsksForOrcaSettings()
-        File.Delete(SettingsFile)
+        File.Delete(Get_SysFileName())
         OnUi(Sub()
                  Dim main = StartMain(Ok, Sub(f)
                                               Dim setting = DirectCast(f, frmORCASetting3)
@@ -35,7 +35,7 @@ Public Class JobTests
                  Assert.Equal("初回起動:ORCAの接続設定を行って下さい。", Dialogs(1))
                  Assert.Equal("テスト内科クリニック", main.txtName.Text)
              End Sub)
-        Assert.Contains("ORCAIPAddress=127.0.0.1", File.ReadAllLines(SettingsFile))
+        Assert.Contains("ORCAIPAddress=127.0.0.1", File.ReadAllLines(Get_SysFileName()))
     End Sub
 
     <Fact>
@@ -95,7 +95,7 @@ Public Class JobTests
                  Assert.Equal("T", main.dgvData2.Rows(0).Cells(5).Value)
              End Sub)
         Assert.Equal(folder & "x True T", shown)
-        Assert.Contains("TaniConvert2_10=T", File.ReadAllLines(SettingsFile))
+        Assert.Contains("TaniConvert2_10=T", File.ReadAllLines(Get_SysFileName()))
     End Sub
 
     <Fact>

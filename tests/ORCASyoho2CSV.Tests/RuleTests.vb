@@ -193,7 +193,7 @@ Public Class SettingsRuleTests
     <Fact>
     Public Sub OrcaSettingsCancelKeepsThem()
         WriteSettings()
-        Dim before = File.ReadAllText(SettingsFile)
+        Dim before = File.ReadAllText(Get_SysFileName())
         OnUi(Sub()
                  Dim main = StartMain()
                  Answer(Sub(f)
@@ -203,7 +203,7 @@ Public Class SettingsRuleTests
                         End Sub)
                  main.mnuToolORCA.PerformClick()
              End Sub)
-        Assert.Equal(before, File.ReadAllText(SettingsFile))
+        Assert.Equal(before, File.ReadAllText(Get_SysFileName()))
         Assert.Equal("127.0.0.1", strORCAIPAddress)
     End Sub
 
