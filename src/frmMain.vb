@@ -8,7 +8,7 @@ Public Class frmMain
     ''' 1 while a grid is being refilled or a batch run is in progress. dgvData_SelectionChanged
     ''' checks it to skip reloading.
     ''' </summary>
-    Private intWSearch As Integer = Integer.Parse("0")
+    Private intWSearch As Integer = 0
     ''' <summary>
     ''' These hold the key of the visit whose drugs are shown. Create_SQL_Data_Show builds its query
     ''' only from these fields.
@@ -31,13 +31,13 @@ Public Class frmMain
 
         ' すべてCSV出力
         Dim intRtn As Integer
-        Dim i As Integer = Integer.Parse("0")
+        Dim i As Integer = 0
         Dim strErrText2 As String = ""
         Dim strErrText3 As String = ""
         Dim strFileName As String = ""
         Dim strMsgFolder As String = ""
 
-        Dim intLoopCount2 As Integer = Integer.Parse("0")
+        Dim intLoopCount2 As Integer = 0
 
         Try
 
@@ -394,8 +394,8 @@ Public Class frmMain
 
     Private Sub dgvData_SelectionChanged(sender As Object, e As EventArgs) Handles dgvData.SelectionChanged
 
-        Dim intRtn As Integer = Integer.Parse("0")
-        Dim intWNyuuinID As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
+        Dim intWNyuuinID As Integer = 0
 
         ' Clearing or refilling the grid also raises this event. The flag keeps it from reading
         ' rows that are being removed.
@@ -450,7 +450,7 @@ Public Class frmMain
 
     Private Sub mnuHelpVerUp_Click(sender As Object, e As EventArgs) Handles mnuHelpVerUp.Click
 
-        Dim intRtn As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
 
         strUpdateURL = "http://www.vendor.example/update/ORCA_Syoho2CSV.html"
         intRtn = Auto_Update()
@@ -617,17 +617,17 @@ Public Class frmMain
     ''' </summary>
     Private Function Set_Data(ByVal strWWSQL As String) As Integer
 
-        Dim intRtn As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
 
-        Dim intI As Integer = Integer.Parse("0")
-        Dim intWY As Integer = Integer.Parse("0")
-        Dim intC As Integer = Integer.Parse("0")
+        Dim intI As Integer = 0
+        Dim intWY As Integer = 0
+        Dim intC As Integer = 0
 
-        Dim intcount As Integer = Integer.Parse("0")
+        Dim intcount As Integer = 0
         Dim strDrName As String = ""
 
         Dim strKubun As String
-        Dim intCnt As Integer = Integer.Parse("0")
+        Dim intCnt As Integer = 0
 
         intI = 0
 
@@ -765,18 +765,18 @@ Public Class frmMain
     ''' </summary>
     Private Function Set_Data_Zaitaku(ByVal strWWSQL As String) As Integer
 
-        Dim intRtn As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
 
-        Dim intI As Integer = Integer.Parse("0")
-        Dim intWY As Integer = Integer.Parse("0")
-        Dim intC As Integer = Integer.Parse("0")
+        Dim intI As Integer = 0
+        Dim intWY As Integer = 0
+        Dim intC As Integer = 0
 
-        Dim intcount As Integer = Integer.Parse("0")
+        Dim intcount As Integer = 0
         Dim strDrName As String = ""
 
         Dim strKubun As String
-        Dim intCnt As Integer = Integer.Parse("0")
-        Dim intKBN As Integer = Integer.Parse("0")
+        Dim intCnt As Integer = 0
+        Dim intKBN As Integer = 0
 
         Dim strPTID As String = ""
 
@@ -943,22 +943,22 @@ Public Class frmMain
     ''' </summary>
     Private Function Set_Data2(ByVal strWWSQL As String) As Integer
 
-        Dim intRtn As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
 
-        Dim intI As Integer = Integer.Parse("0")
-        Dim intWY As Integer = Integer.Parse("0")
-        Dim intC As Integer = Integer.Parse("0")
+        Dim intI As Integer = 0
+        Dim intWY As Integer = 0
+        Dim intC As Integer = 0
 
-        Dim intcount As Integer = Integer.Parse("0")
-        Dim intCnt As Integer = Integer.Parse("0")
+        Dim intcount As Integer = 0
+        Dim intCnt As Integer = 0
 
         Dim strDrName As String = ""
-        Dim strWNAME As String = """"
+        Dim strWNAME As String = ""
         Dim strZainum As String = ""
         Dim strSRYKBN As String = ""
         Dim strSuryo As String = ""
         Dim strKubun As String = ""
-        Dim deSuryo As Decimal = Decimal.Parse("0")
+        Dim deSuryo As Decimal = 0
 
         Try
 
@@ -1068,7 +1068,7 @@ Public Class frmMain
     Private Function Set_Grid() As Integer
 
         Dim c As System.Windows.Forms.DataGridViewColumn
-        Dim intRtn As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -1217,7 +1217,7 @@ Public Class frmMain
     Private Function Set_Grid2() As Integer
 
         Dim c As System.Windows.Forms.DataGridViewColumn
-        Dim intRtn As Integer = Integer.Parse("0")
+        Dim intRtn As Integer = 0
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -1319,7 +1319,7 @@ Public Class frmMain
     ''' </summary>
     Private Function Set_One_Data(ByVal intWY As Integer) As Integer
 
-        Dim intRTN As Integer = Integer.Parse("0")
+        Dim intRTN As Integer = 0
         Dim intWKICHI As Integer
         Dim intZainumI As Integer
         Dim intI As Integer
