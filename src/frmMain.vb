@@ -32,10 +32,6 @@ Public Class frmMain
         ' すべてCSV出力
         Dim intRtn As Integer
         Dim i As Integer = 0
-        Dim strErrText2 As String = ""
-        Dim strErrText3 As String = ""
-        Dim strFileName As String = ""
-        Dim strMsgFolder As String = ""
 
         Dim intLoopCount2 As Integer = 0
 
@@ -119,10 +115,6 @@ Public Class frmMain
     Private Sub cmdOutTandoku_Click(sender As Object, e As EventArgs) Handles cmdOutTandoku.Click
 
         Dim intRtn As Integer
-        Dim strErrText2 As String = ""
-        Dim strErrText3 As String = ""
-        Dim strFileName As String = ""
-        Dim strMsgFolder As String = ""
 
         Try
 
@@ -623,11 +615,7 @@ Public Class frmMain
         Dim intWY As Integer = 0
         Dim intC As Integer = 0
 
-        Dim intcount As Integer = 0
-        Dim strDrName As String = ""
-
         Dim strKubun As String
-        Dim intCnt As Integer = 0
 
         intI = 0
 
@@ -771,11 +759,7 @@ Public Class frmMain
         Dim intWY As Integer = 0
         Dim intC As Integer = 0
 
-        Dim intcount As Integer = 0
-        Dim strDrName As String = ""
-
         Dim strKubun As String
-        Dim intCnt As Integer = 0
         Dim intKBN As Integer = 0
 
         Dim strPTID As String = ""
@@ -945,19 +929,14 @@ Public Class frmMain
 
         Dim intRtn As Integer = 0
 
-        Dim intI As Integer = 0
         Dim intWY As Integer = 0
         Dim intC As Integer = 0
-
-        Dim intcount As Integer = 0
-        Dim intCnt As Integer = 0
 
         Dim strDrName As String = ""
         Dim strWNAME As String = ""
         Dim strZainum As String = ""
         Dim strSRYKBN As String = ""
         Dim strSuryo As String = ""
-        Dim strKubun As String = ""
         Dim deSuryo As Decimal = 0
 
         Try
@@ -979,7 +958,6 @@ Public Class frmMain
             If NpgsqlDataRdr IsNot Nothing AndAlso NpgsqlDataRdr.HasRows Then
 
                 intWY = -1
-                intI = 0
 
                 Do While NpgsqlDataRdr.Read
 
@@ -1068,7 +1046,6 @@ Public Class frmMain
     Private Function Set_Grid() As Integer
 
         Dim c As System.Windows.Forms.DataGridViewColumn
-        Dim intRtn As Integer = 0
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -1217,7 +1194,6 @@ Public Class frmMain
     Private Function Set_Grid2() As Integer
 
         Dim c As System.Windows.Forms.DataGridViewColumn
-        Dim intRtn As Integer = 0
 
         Cursor.Current = Cursors.WaitCursor
 
