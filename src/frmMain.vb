@@ -50,7 +50,7 @@ Public Class frmMain
 
             Cursor.Current = Cursors.WaitCursor
             ' While this is 1, dgvData_SelectionChanged does nothing. Without it, selecting each
-            ' row at 690 would reload the drug grid a second time per row.
+            ' row in the loop would reload the drug grid a second time per row.
             intWSearch = 1
 
             intLoopCount2 = dgvData.Rows.Count - 1
@@ -327,7 +327,7 @@ Public Class frmMain
             strStartUpCommand = strCL
 
             ' -1 stops the process at once with End, and no close events run. 0 marks the title
-            ' and turns on the trial limit used at 831.
+            ' and turns on the trial limit used in cmdSearch_Click.
             If intUserComplet = -1 Then
                 End
             ElseIf intUserComplet = 0 Then
@@ -774,8 +774,8 @@ Public Class frmMain
 
             Cursor.Current = Cursors.WaitCursor
 
-            ' Closed at 1468 even after an error. The return value is then whatever Close_ORCA_DB2
-            ' returns.
+            ' Closed after the Try even after an error. The return value is then whatever
+            ' Close_ORCA_DB2 returns.
             intRtn = Open_ORCA_DB2()
 
             With dgvData2
