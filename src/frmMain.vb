@@ -150,16 +150,16 @@ Public Class frmMain
         Dim strW1SDATE As String
         Dim strW1EDATE As String
 
-        Dim strWSNyuGai As String = ""
-        Dim strWSName As String = ""
-        Dim strWSKAId As String = ""
+        Dim strWSCode As String = ""
+        Dim strWSKa As String = ""
+        Dim strWSHospNum As String = ""
         Dim strWWhere As String = ""
-        Dim strWOeder As String = ""
+        Dim strWOrder As String = ""
 
-        Dim strCombWORDER As String() = Nothing
+        Dim strCombKa As String() = Nothing
 
         ' Batch output follows this order: kana name, then visit date.
-        strWOeder = " ORDER BY kananame,sryymd"
+        strWOrder = " ORDER BY kananame,sryymd"
         intWSearch = 1
 
         ' Removing the slashes from the Short picker text gives yyyyMMdd. sryymd is compared as
@@ -229,31 +229,31 @@ Public Class frmMain
 
         ' Text typed by the user goes straight into the SQL, so single quotes are doubled.
         If txtSCode.Text.Length > 0 Then
-            strWSNyuGai = " AND tbl_ptnum.ptnum='" & txtSCode.Text.Replace("'", "''") & "'"
+            strWSCode = " AND tbl_ptnum.ptnum='" & txtSCode.Text.Replace("'", "''") & "'"
         End If
 
         If cmbSKa.Text.Length > 0 Then
 
             ' Only the text before the first '-' of the combo entry is used as the department
             ' code.
-            strCombWORDER = cmbSKa.Text.Split("-"c)
+            strCombKa = cmbSKa.Text.Split("-"c)
 
-            If strCombWORDER(0).Length > 0 Then
-                strWSName = " AND tbl_jyurrk.sryka='" & strCombWORDER(0).Replace("'", "''") & "'"
+            If strCombKa(0).Length > 0 Then
+                strWSKa = " AND tbl_jyurrk.sryka='" & strCombKa(0).Replace("'", "''") & "'"
             End If
 
         End If
 
         ' When the field is empty, visits of every hospnum are listed.
         If txtHospNum.Text.Length > 0 Then
-            strWSKAId = " AND tbl_jyurrk.hospnum='" & txtHospNum.Text.Replace("'", "''") & "'"
+            strWSHospNum = " AND tbl_jyurrk.hospnum='" & txtHospNum.Text.Replace("'", "''") & "'"
         End If
 
         ' Set_Data_Zaitaku needs its own per-row check, so the 在宅 search takes a separate path.
         If chkZaitaku.Checked = True Then
-            intRtn = Set_Data_Zaitaku(strWSQL1 & strWSQL & strWWhere & strWSNyuGai & strWSName & strWSKAId & strWOeder)
+            intRtn = Set_Data_Zaitaku(strWSQL1 & strWSQL & strWWhere & strWSCode & strWSKa & strWSHospNum & strWOrder)
         Else
-            intRtn = Set_Data(strWSQL1 & strWSQL & strWWhere & strWSNyuGai & strWSName & strWSKAId & strWOeder)
+            intRtn = Set_Data(strWSQL1 & strWSQL & strWWhere & strWSCode & strWSKa & strWSHospNum & strWOrder)
         End If
 
         ' The refill ran with the selection handler muted, so the first row's drugs are loaded
@@ -387,7 +387,7 @@ Public Class frmMain
     Private Sub dgvData_SelectionChanged(sender As Object, e As EventArgs) Handles dgvData.SelectionChanged
 
         Dim intRtn As Integer = 0
-        Dim intWNyuuinID As Integer = 0
+        Dim intWY As Integer = 0
 
         ' Clearing or refilling the grid also raises this event. The flag keeps it from reading
         ' rows that are being removed.
@@ -397,20 +397,20 @@ Public Class frmMain
 
         With dgvData
 
-            intWNyuuinID = .CurrentCellAddress.Y
+            intWY = .CurrentCellAddress.Y
 
-            strWWPTID = .Rows(intWNyuuinID).Cells(17).Value.ToString
-            strWWTDay = .Rows(intWNyuuinID).Cells(6).Value.ToString
+            strWWPTID = .Rows(intWY).Cells(17).Value.ToString
+            strWWTDay = .Rows(intWY).Cells(6).Value.ToString
 
-            If .Rows(intWNyuuinID).Cells(5).Value.ToString = "外来" Then
+            If .Rows(intWY).Cells(5).Value.ToString = "外来" Then
                 strWGaiNyu = "2"
             Else
                 strWGaiNyu = "1"
             End If
 
-            strWKa = .Rows(intWNyuuinID).Cells(16).Value.ToString
-            strWDoctorCode = .Rows(intWNyuuinID).Cells(18).Value.ToString
-            strWHokenCD = .Rows(intWNyuuinID).Cells(21).Value.ToString
+            strWKa = .Rows(intWY).Cells(16).Value.ToString
+            strWDoctorCode = .Rows(intWY).Cells(18).Value.ToString
+            strWHokenCD = .Rows(intWY).Cells(21).Value.ToString
 
         End With
 
@@ -766,7 +766,7 @@ Public Class frmMain
 
         Dim strSRYYMD As String = ""
 
-        Dim strSRYKbn As String = ""
+        Dim strSRYKa As String = ""
 
         intI = 0
 
@@ -820,10 +820,10 @@ Public Class frmMain
                             (NpgsqlDataRdr("srykbn4").ToString.Trim = "01")) Then
                             intKBN = 1
                         Else
-                            strSRYKbn = NpgsqlDataRdr("sryka").ToString.Trim
+                            strSRYKa = NpgsqlDataRdr("sryka").ToString.Trim
                             strPTID = NpgsqlDataRdr("ptid").ToString.Trim
                             strSRYYMD = NpgsqlDataRdr("sryymd").ToString.Trim
-                            intKBN = ORCA_Check_Zaitaku(strPTID, strSRYYMD, strSRYKbn)
+                            intKBN = ORCA_Check_Zaitaku(strPTID, strSRYYMD, strSRYKa)
                         End If
 
                         If intKBN = 1 Then
@@ -934,7 +934,7 @@ Public Class frmMain
 
         Dim strDrName As String = ""
         Dim strWNAME As String = ""
-        Dim strZainum As String = ""
+        Dim strZaisyu As String = ""
         Dim strSRYKBN As String = ""
         Dim strSuryo As String = ""
         Dim deSuryo As Decimal = 0
@@ -965,13 +965,13 @@ Public Class frmMain
 
                     ' For any other srykbn the label from the previous row is kept.
                     If strSRYKBN = "21" Then
-                        strZainum = "内服"
+                        strZaisyu = "内服"
                     ElseIf strSRYKBN = "22" Then
-                        strZainum = "頓服"
+                        strZaisyu = "頓服"
                     ElseIf strSRYKBN = "23" Then
-                        strZainum = "外用"
+                        strZaisyu = "外用"
                     ElseIf strSRYKBN = "14" Then
-                        strZainum = "在宅"
+                        strZaisyu = "在宅"
                     End If
 
                     With dgvData2
@@ -982,7 +982,7 @@ Public Class frmMain
 
                             .Rows.Add()
 
-                            .Rows(intWY).Cells(0).Value = (strZainum)
+                            .Rows(intWY).Cells(0).Value = (strZaisyu)
                             .Rows(intWY).Cells(1).Value = (NpgsqlDataRdr("zainum").ToString.Trim)
                             .Rows(intWY).Cells(2).Value = (NpgsqlDataRdr("srycd").ToString.Trim)
 
@@ -1311,7 +1311,7 @@ Public Class frmMain
 
         Dim strOutKA As String
         Dim strZaiNum2 As String
-        Dim strOutTantoID As String
+        Dim strOutHonke As String
         Dim strOutPTID As String
         Dim strOutDay As String
         Dim WZaicodeOld As String
@@ -1406,11 +1406,11 @@ Public Class frmMain
 
                 strOutKA = CType(.Rows(intWY).Cells(9).Value, String)
                 strZaiNum2 = CType(.Rows(intWY).Cells(10).Value, String)
-                strOutTantoID = CType(.Rows(intWY).Cells(11).Value, String)
+                strOutHonke = CType(.Rows(intWY).Cells(11).Value, String)
 
                 strCret = "23," & strOutKA & "," & strZaiNum2 & ","
                 ' Anything other than 本人, including the blank 包括 rows, is written as 2.
-                If strOutTantoID = "本人" Then
+                If strOutHonke = "本人" Then
                     strCret &= "1"
                 Else
                     strCret &= "2"
